@@ -320,7 +320,7 @@ Partial Public Class Form1
                     f1 = File.OpenText(路径)
                     网卡号 = f1.ReadToEnd.ToString
                 Else
-                    网卡号 = "TELVETRA-" & Year(Now()) & Day(Now()) & Month(Now()) & Hour(Now()) & Minute(Now()) & Second(Now())
+                    网卡号 = "TELVETRA-" & Year(Now()) & DateAndTime.Day(Now()) & Month(Now()) & Hour(Now()) & Minute(Now()) & Second(Now())
                     IO.File.WriteAllText(路径, 网卡号)
                 End If
             End If

@@ -50,7 +50,6 @@ Partial Public Class Form1
         Dim dwTotalVirtual As UInt32
         Dim dwAvailVirtual As UInt32
     End Structure
-    Declare Sub GlobalMemoryStatus Lib "kernel32" (ByRef meminfo As MEMORY_INFO)
     '内存管理界面
     Public Sub 内存管理a()
         Try

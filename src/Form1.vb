@@ -73,19 +73,6 @@ Partial Public Class Form1
     Private objWMI As Object = GetObject("winmgmts:")
     Private 多核 As Integer = 0
 
-    ''' <summary>
-    ''' The "A" alias marshals every string as ANSI. Section, key or file names with characters
-    ''' outside the current code page will not reach the API intact. lpReturned must already hold at
-    ''' least nSize characters. The result is the number of characters copied, without the
-    ''' terminating null.
-    ''' </summary>
-    Private Declare Function GetPrivateProfileString Lib "kernel32" Alias "GetPrivateProfileStringA" (ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal lpDefault As String, ByVal lpReturned As String, ByVal nSize As Integer, ByVal lpFileName As String) As Integer
-
-    ''' <summary>
-    ''' The ANSI conversion applies here too. Passing Nothing as lpKeyName deletes the whole
-    ''' section, and Nothing as lpString deletes the key.
-    ''' </summary>
-    Private Declare Function WritePrivateProfileString Lib "kernel32" Alias "WritePrivateProfileStringA" (ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal lpString As String, ByVal lpFileName As String) As Integer
 
     ''' <summary>
     ''' Declared as a Sub, so the length the API returns is discarded. The StringBuilder needs a

@@ -1,7 +1,6 @@
 Imports System.Text
 Imports System.IO
 Imports System.Net
-Imports System.Net.WebClient
 Imports System.Security.AccessControl
 Imports System.Security.Principal
 
