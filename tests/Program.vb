@@ -1,0 +1,135 @@
+Imports System.Net
+Imports System.Reflection
+Imports System.Threading
+Imports 服务器文件夹监控器
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>Runs the program's main form as the program does, with the maker's-site stand-in on a free port.</summary>
+Public Module Program
+    Public ReadOnly Folder As String = Application.StartupPath
+    Public ReadOnly IniPath As String = Path.Combine(Folder, "server.ini")
+    Private site As Process
+
+    Private Sub StartSite()
+        If site IsNot Nothing Then Return
+        Dim probe As New Sockets.TcpListener(IPAddress.Loopback, 0)
+        probe.Start()
+        Dim port As Integer = CType(probe.LocalEndpoint, IPEndPoint).Port
+        probe.Stop()
+        site = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(Folder, "site.exe") & """ " & port) With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True})
+        site.StandardOutput.ReadLine()
+        WebRequest.DefaultWebProxy = New WebProxy("127.0.0.1", port)
+        AddHandler AppDomain.CurrentDomain.DomainUnload, Sub() site.Kill()
+    End Sub
+
+    ''' <summary>The program's Form1, shown, once its version check has loaded the signatures.</summary>
+    Public Function StartForm1() As Form1
+        StartSite()
+        Dim form As Form1 = Global.服务器文件夹监控器.My.MyProject.Forms.Form1
+        form.Show()
+        Assert.True(Until(Function() form.特征码 <> ""), "the version check did not finish")
+        Return form
+    End Function
+
+    ''' <summary>Ends the running Form1 and any window it opened, then starts it again.</summary>
+    Public Function Restart() As Form1
+        CloseAll()
+        Return StartForm1()
+    End Function
+
+    Public Sub CloseAll()
+        For Each open As Form In Application.OpenForms.Cast(Of Form).ToArray()
+            If TypeOf open IsNot Form1 Then open.Dispose()
+        Next
+        Dim form As Form1 = Global.服务器文件夹监控器.My.MyProject.Forms.Form1
+        form.停止监控()
+        Global.服务器文件夹监控器.My.MyProject.Forms.Form1 = Nothing
+    End Sub
+
+    ''' <summary>Pumps the window messages until the condition holds or the time runs out.</summary>
+    Public Function Until(ByVal condition As Func(Of Boolean), Optional ByVal seconds As Integer = 10) As Boolean
+        Dim deadline As Date = Now.AddSeconds(seconds)
+        Do Until condition() OrElse Now > deadline
+            Application.DoEvents()
+            Thread.Sleep(20)
+        Loop
+        Return condition()
+    End Function
+
+    Public Function OpenForm(Of T As Form)() As T
+        Assert.True(Until(Function() Application.OpenForms.OfType(Of T).Any()), GetType(T).Name & " did not open")
+        Return Application.OpenForms.OfType(Of T).First()
+    End Function
+
+    Public Function NewFolder() As String
+        Dim made As String = Path.Combine(Path.GetTempPath(), "watched-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(made)
+        Return made
+    End Function
+
+    Public Function Rows(ByVal list As ListView) As List(Of String)
+        Return list.Items.Cast(Of ListViewItem).Select(Function(r) r.Text & "|" & r.SubItems(1).Text).ToList()
+    End Function
+End Module
+
+''' <summary>Answers the modal windows the program opens (message boxes, the folder dialog), keeping their texts.</summary>
+Public Class Dialogs
+    Implements IDisposable
+    Public ReadOnly Texts As New List(Of String)
+    Public Answer As DialogResult = DialogResult.Yes
+    Private running As Boolean = True
+    Private ReadOnly seen As New HashSet(Of Form)
+
+    Public Sub New()
+        Dim watcher As New Thread(AddressOf Watch) With {.IsBackground = True}
+        watcher.Start()
+    End Sub
+
+    Private Sub Watch()
+        Do While running
+            Try
+                For Each open As Form In Application.OpenForms.Cast(Of Form).ToArray()
+                    If open.Modal AndAlso open.IsHandleCreated AndAlso seen.Add(open) Then
+                        Dim text As FieldInfo = open.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+                        SyncLock Texts
+                            Texts.Add(If(text Is Nothing, open.Text, CStr(text.GetValue(open))))
+                        End SyncLock
+                        Dim result As DialogResult = Answer
+                        open.BeginInvoke(New MethodInvoker(Sub() open.DialogResult = result))
+                    End If
+                Next
+            Catch ex As InvalidOperationException
+            End Try
+            Thread.Sleep(50)
+        Loop
+    End Sub
+
+    ''' <summary>Waits for a window whose text holds the words, and says whether it came.</summary>
+    Public Function Saw(ByVal words As String) As Boolean
+        Return Until(Function()
+                         SyncLock Texts
+                             Return Texts.Any(Function(t) t.Contains(words))
+                         End SyncLock
+                     End Function)
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        running = False
+    End Sub
+End Class
+
+''' <summary>Each test starts from no server.ini and ends the program's windows.</summary>
+Public MustInherit Class ProgramTest
+    Implements IDisposable
+    Protected ReadOnly Dialogs As New Dialogs()
+
+    Protected Sub New()
+        File.Delete(IniPath)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        CloseAll()
+        Dialogs.Dispose()
+    End Sub
+End Class
