@@ -45,6 +45,9 @@ Public Module Program
         Dim form As Form1 = Global.服务器文件夹监控器.My.MyProject.Forms.Form1
         form.停止监控()
         Global.服务器文件夹监控器.My.MyProject.Forms.Form1 = Nothing
+        ' Finalizers of Mono's tray windows need the display, so they run now rather than at unload.
+        GC.Collect()
+        GC.WaitForPendingFinalizers()
     End Sub
 
     ''' <summary>Pumps the window messages until the condition holds or the time runs out.</summary>
