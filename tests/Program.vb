@@ -39,15 +39,13 @@ Public Module Program
     End Function
 
     Public Sub CloseAll()
+        ' Under Mono the form's disposal leaves the tray icon to its finalizer, which fails once the display is gone.
+        Global.服务器文件夹监控器.My.MyProject.Forms.Form1.NotifyIcon1.Dispose()
         For Each open As Form In Application.OpenForms.Cast(Of Form).ToArray()
             If TypeOf open IsNot Form1 Then open.Dispose()
         Next
-        Dim form As Form1 = Global.服务器文件夹监控器.My.MyProject.Forms.Form1
-        form.停止监控()
+        Global.服务器文件夹监控器.My.MyProject.Forms.Form1.停止监控()
         Global.服务器文件夹监控器.My.MyProject.Forms.Form1 = Nothing
-        ' Finalizers of Mono's tray windows need the display, so they run now rather than at unload.
-        GC.Collect()
-        GC.WaitForPendingFinalizers()
     End Sub
 
     ''' <summary>Pumps the window messages until the condition holds or the time runs out.</summary>
