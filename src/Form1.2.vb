@@ -149,7 +149,7 @@ Partial Public Class Form1
                 ss = sp(0)
             End If
             aa = ss.Replace("［发现可疑文件］", "")
-            Process.Start(Mid(aa, 1, InStrRev(aa, "\")))
+            Process.Start(Mid(aa, 1, Math.Max(InStrRev(aa, "\"), InStrRev(aa, "/"))))
         Catch ex As Exception
             MsgBox(ex.Message + vbCrLf + ex.StackTrace)
         End Try

@@ -86,6 +86,7 @@ Partial Public Class Form1
                             添加("更名", ByVale.OldFullPath & " → " & ByVale.FullPath.ToString, 内容)
                             Timer1.Enabled = True
                             标识 = 1
+                            Exit For
                         End If
                     End If
                 Next
@@ -125,6 +126,7 @@ Partial Public Class Form1
                                 添加("新增", ByVale.FullPath.ToString, 特征码)
                                 Timer1.Enabled = True
                                 标识 = 1
+                                Exit For
                             End If
                         End If
                     End If
@@ -262,6 +264,7 @@ Partial Public Class Form1
                             Me.添加("删除", ByVale.FullPath.ToString, "")
                             Timer1.Enabled = True
                             标识 = 1
+                            Exit For
                         End If
                     End If
                 Next

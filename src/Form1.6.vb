@@ -127,9 +127,9 @@ Partial Public Class Form1
             ' Only acts while a path is pending; clearing it afterwards makes a second click on
             ' the same notice do nothing.
             If 路径 <> "" And 双击标识 = "" Then
-                ' Cut the path just after its last backslash to get the folder, e.g. "D:\a\b.exe"
+                ' Cut the path just after its last backslash or slash to get the folder, e.g. "D:\a\b.exe"
                 ' gives "D:\a\".
-                System.Diagnostics.Process.Start(Mid(路径, 1, CInt(InStrRev(路径, "\").ToString.Replace("［发现可疑文件］", ""))))
+                System.Diagnostics.Process.Start(Mid(路径, 1, Math.Max(InStrRev(路径, "\"), InStrRev(路径, "/"))))
                 路径 = ""
             End If
         Catch ex As Exception

@@ -11,7 +11,7 @@ Public Module Program
     Public ReadOnly IniPath As String = Path.Combine(Folder, "server.ini")
     Private site As Process
 
-    Private Sub StartSite()
+    Private Sub Prepare()
         If site IsNot Nothing Then Return
         Dim probe As New Sockets.TcpListener(IPAddress.Loopback, 0)
         probe.Start()
@@ -25,7 +25,7 @@ Public Module Program
 
     ''' <summary>The program's Form1, shown, once its version check has loaded the signatures.</summary>
     Public Function StartForm1() As Form1
-        StartSite()
+        Prepare()
         Dim form As Form1 = Global.服务器文件夹监控器.My.MyProject.Forms.Form1
         form.Show()
         Assert.True(Until(Function() form.特征码 <> ""), "the version check did not finish")
@@ -48,15 +48,20 @@ Public Module Program
         Global.服务器文件夹监控器.My.MyProject.Forms.Form1 = Nothing
     End Sub
 
-    ''' <summary>Pumps the window messages until the condition holds or the time runs out.</summary>
+    ''' <summary>Waits until the condition holds or the time runs out. It pumps no messages: under Mono, painting here
+    ''' while the program's watcher threads change the controls corrupts libgdiplus.</summary>
     Public Function Until(ByVal condition As Func(Of Boolean), Optional ByVal seconds As Integer = 10) As Boolean
         Dim deadline As Date = Now.AddSeconds(seconds)
         Do Until condition() OrElse Now > deadline
-            Application.DoEvents()
             Thread.Sleep(20)
         Loop
         Return condition()
     End Function
+
+    ''' <summary>A click as the user makes it, for controls without PerformClick (a check box toggles first).</summary>
+    Public Sub ClickOn(ByVal control As Control)
+        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(control, {EventArgs.Empty})
+    End Sub
 
     Public Function OpenForm(Of T As Form)() As T
         Assert.True(Until(Function() Application.OpenForms.OfType(Of T).Any()), GetType(T).Name & " did not open")
@@ -80,7 +85,7 @@ Public Class Dialogs
     Public ReadOnly Texts As New List(Of String)
     Public Answer As DialogResult = DialogResult.Yes
     Private running As Boolean = True
-    Private ReadOnly seen As New HashSet(Of Form)
+    Private ReadOnly answeredAt As New Dictionary(Of Form, Date)
 
     Public Sub New()
         Dim watcher As New Thread(AddressOf Watch) With {.IsBackground = True}
@@ -91,7 +96,7 @@ Public Class Dialogs
         Do While running
             Try
                 For Each open As Form In Application.OpenForms.Cast(Of Form).ToArray()
-                    If open.Modal AndAlso open.IsHandleCreated AndAlso seen.Add(open) Then
+                    If open.Modal AndAlso open.Visible AndAlso Unanswered(open) Then
                         Dim text As FieldInfo = open.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
                         SyncLock Texts
                             Texts.Add(If(text Is Nothing, open.Text, CStr(text.GetValue(open))))
@@ -105,6 +110,14 @@ Public Class Dialogs
             Thread.Sleep(50)
         Loop
     End Sub
+
+    ''' <summary>True when the window was not answered in the last half second (Mono shows a folder dialog's window again).</summary>
+    Private Function Unanswered(ByVal window As Form) As Boolean
+        Dim answered As Date
+        If answeredAt.TryGetValue(window, answered) AndAlso Now < answered.AddSeconds(0.5) Then Return False
+        answeredAt(window) = Now
+        Return True
+    End Function
 
     ''' <summary>Waits for a window whose text holds the words, and says whether it came.</summary>
     Public Function Saw(ByVal words As String) As Boolean

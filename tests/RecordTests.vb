@@ -1,0 +1,70 @@
+Imports 服务器文件夹监控器
+
+Public Class RecordTests
+    Inherits ProgramTest
+
+    Private Shared Function Count(ByVal form As Form1, ByVal operation As String, ByVal ending As String) As Integer
+        Return Rows(form.ListView1).Where(Function(r) r.StartsWith(operation & "|") AndAlso r.EndsWith(ending)).Count()
+    End Function
+
+    <Fact>
+    Public Sub EachEventIsOneRow()
+        Dim watched As String = NewFolder()
+        Dim form As Form1 = FolderTests.StartWatching(watched)
+        form.Button开始监控.PerformClick()
+        Dim page As String = Path.Combine(watched, "a.aspx")
+        File.WriteAllText(page, "page")
+        Assert.True(Until(Function() Count(form, "新增", "a.aspx") > 0))
+        File.AppendAllText(page, "more")
+        Assert.True(Until(Function() Count(form, "", "a.aspx") > 0))
+        File.Delete(page)
+        Assert.True(Until(Function() Count(form, "删除", "a.aspx") > 0))
+        ' Mono's watcher reports a rename as a new and a deleted file, so the rename is raised as Windows raises it.
+        form.更名文件(Nothing, New RenamedEventArgs(WatcherChangeTypes.Renamed, watched, "c.aspx", "b.aspx"))
+        Until(Function() False, 1)
+        Assert.Equal(1, Count(form, "新增", "a.aspx"))
+        Assert.Equal(1, Count(form, "删除", "a.aspx"))
+        Assert.Equal(1, Count(form, "更名", "b.aspx → " & watched & "/c.aspx"))
+        Assert.Equal(Environment.UserName, form.ListView1.Items(0).SubItems(2).Text)
+    End Sub
+
+    <Fact>
+    Public Sub SubfoldersAreRecordedOnlyWithTheOptionAndExclusionsAreDropped()
+        Dim watched As String = NewFolder()
+        Dim inner As String = Directory.CreateDirectory(Path.Combine(watched, "inner")).FullName
+        Dim form As Form1 = FolderTests.StartWatching(watched)
+        ClickOn(form.CheckBox包含子目录)
+        Assert.Contains("zml=False", File.ReadAllText(IniPath))
+        form.WriteINI("Server", "noLB", "skip", IniPath)
+        form = Restart()
+        Assert.False(form.CheckBox包含子目录.Checked)
+        form.Button开始监控.PerformClick()
+        File.WriteAllText(Path.Combine(inner, "deep.asp"), "page")
+        File.WriteAllText(Path.Combine(watched, "skip.asp"), "page")
+        File.WriteAllText(Path.Combine(watched, "top.asp"), "page")
+        Assert.True(Until(Function() Rows(form.ListView1).Any(Function(r) r.EndsWith("top.asp"))))
+        ClickOn(form.CheckBox包含子目录)
+        form.Button停止监控.PerformClick()
+        form.Button开始监控.PerformClick()
+        File.WriteAllText(Path.Combine(inner, "deeper.asp"), "page")
+        Assert.True(Until(Function() Rows(form.ListView1).Any(Function(r) r.EndsWith("deeper.asp"))))
+        Assert.DoesNotContain(Rows(form.ListView1), Function(r) r.EndsWith("deep.asp") OrElse r.Contains("skip.asp"))
+    End Sub
+
+    <Fact>
+    Public Sub RowsAreDeletedAndCleared()
+        Dim watched As String = NewFolder()
+        Dim form As Form1 = FolderTests.StartWatching(watched)
+        form.Button开始监控.PerformClick()
+        File.WriteAllText(Path.Combine(watched, "one.asp"), "page")
+        File.WriteAllText(Path.Combine(watched, "two.asp"), "page")
+        Assert.True(Until(Function() Rows(form.ListView1).Any(Function(r) r.EndsWith("two.asp"))))
+        Dim chosen As ListViewItem = form.ListView1.Items(0)
+        chosen.Selected = True
+        form.删除选中ToolStripMenuItem.PerformClick()
+        Assert.DoesNotContain(chosen, form.ListView1.Items.Cast(Of ListViewItem)())
+        Assert.NotEmpty(form.ListView1.Items)
+        form.Button清空记录.PerformClick()
+        Assert.Empty(form.ListView1.Items)
+    End Sub
+End Class
