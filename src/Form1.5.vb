@@ -251,7 +251,7 @@ Partial Public Class Form1
             Dim str As String = Application.StartupPath & "\log\" & ListBox日志列表.Text
             GroupBox4.Text = ListBox日志列表.Text & " 日志详细"
             TextBox日志列表.Text = System.IO.File.ReadAllText(str)
-            For I As Integer = 1 To TextBox日志列表.Lines.Length - 1
+            For I As Integer = 0 To TextBox日志列表.Lines.Length - 1
                 Dim Line As String = TextBox日志列表.Lines(I).ToString.Trim
                 If Line <> "" Then
                     ' A row written as "a◆<tab>b◆<tab>c◆<tab>d" splits into exactly four parts,

@@ -100,9 +100,9 @@ Partial Public Class Form1
             sw = myFile.CreateText()
             sw.WriteLine("操作" & vbTab & "路径" & vbTab & "操作用户" & vbTab & "时间")
             For i = 0 To ListView1.Items.Count - 1
-                ' Each row is "op·telvetra→path·telvetra→user·telvetra→time"; every item needs at
+                ' Each row is "op◆<tab>path◆<tab>user◆<tab>time", the layout ListBox日志列表_Click reads; every item needs at
                 ' least four columns.
-                sw.WriteLine(String.Format("{0}{1}" & vbTab & "{2}{3}" & vbTab & "{4}{5}" & vbTab & "{6}", ListView1.Items(i).Text, "telvetra", ListView1.Items(i).SubItems(1).Text, "telvetra", ListView1.Items(i).SubItems(2).Text, "telvetra", ListView1.Items(i).SubItems(3).Text))
+                sw.WriteLine(String.Format("{0}{1}" & vbTab & "{2}{3}" & vbTab & "{4}{5}" & vbTab & "{6}", ListView1.Items(i).Text, "◆", ListView1.Items(i).SubItems(1).Text, "◆", ListView1.Items(i).SubItems(2).Text, "◆", ListView1.Items(i).SubItems(3).Text))
             Next
             sw.Close()
         Else
@@ -113,7 +113,7 @@ Partial Public Class Form1
             write = myFile.CreateText()
             write.WriteLine(reader)
             For i = 0 To ListView1.Items.Count - 1
-                write.WriteLine(String.Format("{0}{1}" & vbTab & "{2}{3}" & vbTab & "{4}{5}" & vbTab & "{6}", ListView1.Items(i).Text, "telvetra", ListView1.Items(i).SubItems(1).Text, "telvetra", ListView1.Items(i).SubItems(2).Text, "telvetra", ListView1.Items(i).SubItems(3).Text))
+                write.WriteLine(String.Format("{0}{1}" & vbTab & "{2}{3}" & vbTab & "{4}{5}" & vbTab & "{6}", ListView1.Items(i).Text, "◆", ListView1.Items(i).SubItems(1).Text, "◆", ListView1.Items(i).SubItems(2).Text, "◆", ListView1.Items(i).SubItems(3).Text))
             Next
             write.Close()
         End If

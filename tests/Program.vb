@@ -10,6 +10,7 @@ Public Module Program
     Public ReadOnly Folder As String = Application.StartupPath
     Public ReadOnly IniPath As String = Path.Combine(Folder, "server.ini")
     Private site As Process
+    Public Proxy As String
 
     Private Sub Prepare()
         If site IsNot Nothing Then Return
@@ -19,7 +20,8 @@ Public Module Program
         probe.Stop()
         site = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(Folder, "site.exe") & """ " & port) With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True})
         site.StandardOutput.ReadLine()
-        WebRequest.DefaultWebProxy = New WebProxy("127.0.0.1", port)
+        Proxy = "http://127.0.0.1:" & port
+        WebRequest.DefaultWebProxy = New WebProxy(Proxy)
         AddHandler AppDomain.CurrentDomain.DomainUnload, Sub() site.Kill()
     End Sub
 
@@ -33,6 +35,16 @@ Public Module Program
     End Function
 
     ''' <summary>Ends the running Form1 and any window it opened, then starts it again.</summary>
+    ''' <summary>Runs Tests.exe as a child process: the program's code that ends its process runs there.</summary>
+    Public Sub RunChild(ByVal ParamArray args() As String)
+        Prepare()
+        Dim start As New ProcessStartInfo("mono", """" & Path.Combine(Folder, "Tests.exe") & """ " & String.Join(" ", args.Select(Function(a) """" & a & """"))) With {.UseShellExecute = False}
+        start.EnvironmentVariables("http_proxy") = Proxy
+        Using child As Process = Process.Start(start)
+            Assert.True(child.WaitForExit(30000), "the child did not end")
+        End Using
+    End Sub
+
     Public Function Restart() As Form1
         CloseAll()
         Return StartForm1()
