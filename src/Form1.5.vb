@@ -458,7 +458,7 @@ Partial Public Class Form1
             jmail.Body = "<table width=""100%"" border=""0"" align=""center"" cellpadding=""5"" cellspacing=""1"" bgcolor=""#006699"">" + sql + "</table>"
             jmail.MailServerUserName = Me.mailuser '认证用户名
             jmail.MailServerPassWord = Me.maipass   '认证用户密码
-            jmail.Send(smtpurl, False)
+            jmail.Send(smtpurl & ":" & smtpPort, False)
         Catch ex As Exception
 
         End Try
