@@ -4,11 +4,6 @@ Imports 服务器文件夹监控器
 Public Class FolderTests
     Inherits ProgramTest
 
-    Friend Shared Function StartWatching(ByVal ParamArray folders() As String) As Form1
-        StartForm1().WriteINI("Directory", "ml", String.Join("|", folders) & "|", IniPath)
-        Return Restart()
-    End Function
-
     Private Shared Sub ChooseInDialog(ByVal form As Form1, ByVal folder As String)
         Dim dialog = CType(GetType(Form1).GetProperty("folderBrowserDialog1", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(form), FolderBrowserDialog)
         dialog.SelectedPath = folder

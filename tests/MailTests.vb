@@ -62,7 +62,7 @@ Public Class MailTests
     End Sub
 
     Private Shared Function Reporting(ByVal smtp As Smtp, ByVal watched As String) As Form1
-        Dim form As Form1 = FolderTests.StartWatching(watched)
+        Dim form As Form1 = StartWatching(watched)
         form.注册 = "yes"
         form.smtpurl = "127.0.0.1"
         form.smtpPort = CStr(smtp.Port)

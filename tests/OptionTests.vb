@@ -9,7 +9,7 @@ Public Class OptionTests
     <Fact>
     Public Sub ThePaidBoxesAnswerTheFreeEditionAndRenameProtectionRenamesAFlaggedFile()
         Dim watched As String = NewFolder()
-        Dim form As Form1 = FolderTests.StartWatching(watched)
+        Dim form As Form1 = StartWatching(watched)
         ClickOn(form.CheckBox改名保护)
         ClickOn(form.CheckBox木马特征)
         Assert.Equal(2, Dialogs.Texts.Where(Function(t) t.Contains("免费版本不能使用该功能")).Count())
@@ -19,8 +19,8 @@ Public Class OptionTests
         ClickOn(form.CheckBox改名保护)
         Assert.Contains("gainame=True", File.ReadAllText(IniPath))
         form.Button开始监控.PerformClick()
-        Dim shell As String = Path.Combine(watched, "shell.asp")
-        File.WriteAllText(shell, "<% execute(request(""x"")) %>")
+        Dim shell As String = Path.Combine(watched, "shell.php")
+        File.WriteAllText(shell, "<?php eval(request('x')); ?>")
         Assert.True(Until(Function() Directory.GetFiles(watched).Any(Function(f) f.StartsWith(shell & "保护改名") AndAlso f.EndsWith(".TXT"))))
         Assert.False(File.Exists(shell))
     End Sub
@@ -28,7 +28,7 @@ Public Class OptionTests
     <Fact>
     Public Sub AutoStartIsSavedInTheRegistryAndStartsMonitoringAtTheNextStart()
         Dim watched As String = NewFolder()
-        Dim form As Form1 = FolderTests.StartWatching(watched)
+        Dim form As Form1 = StartWatching(watched)
         ClickOn(form.CheckBox开机运行)
         Assert.Contains("auto=True", File.ReadAllText(IniPath))
         Assert.Equal(Application.ExecutablePath, Registry.GetValue(RunKey, "监视文件夹", Nothing))

@@ -11,6 +11,7 @@ Public Module Program
     Public ReadOnly IniPath As String = Path.Combine(Folder, "server.ini")
     Private site As Process
     Public Proxy As String
+    Private sweeper As Dialogs
 
     Private Sub Prepare()
         If site IsNot Nothing Then Return
@@ -23,6 +24,8 @@ Public Module Program
         Proxy = "http://127.0.0.1:" & port
         WebRequest.DefaultWebProxy = New WebProxy(Proxy)
         AddHandler AppDomain.CurrentDomain.DomainUnload, Sub() site.Kill()
+        ' Message boxes that the program's watcher threads open after their test has ended are closed too.
+        sweeper = New Dialogs() With {.Patience = TimeSpan.FromSeconds(2), .Answer = DialogResult.OK}
     End Sub
 
     ''' <summary>The program's Form1, shown, once its version check has loaded the signatures.</summary>
@@ -35,6 +38,12 @@ Public Module Program
     End Function
 
     ''' <summary>Ends the running Form1 and any window it opened, then starts it again.</summary>
+    ''' <summary>Form1 started again with these folders saved in its list.</summary>
+    Public Function StartWatching(ByVal ParamArray folders() As String) As Form1
+        StartForm1().WriteINI("Directory", "ml", String.Join("|", folders) & "|", IniPath)
+        Return Restart()
+    End Function
+
     ''' <summary>Runs Tests.exe as a child process: the program's code that ends its process runs there.</summary>
     Public Sub RunChild(ByVal ParamArray args() As String)
         Prepare()
@@ -57,7 +66,12 @@ Public Module Program
             If TypeOf open IsNot Form1 Then open.Dispose()
         Next
         Global.服务器文件夹监控器.My.MyProject.Forms.Form1.停止监控()
-        Global.服务器文件夹监控器.My.MyProject.Forms.Form1 = Nothing
+        Try
+            Global.服务器文件夹监控器.My.MyProject.Forms.Form1 = Nothing
+        Catch ex As NullReferenceException
+            ' Mono's ListView, filled from the program's watcher threads at once, can fail to dispose; the next test starts a new form all the same.
+            Global.服务器文件夹监控器.My.MyProject.Forms.m_Form1 = Nothing
+        End Try
     End Sub
 
     ''' <summary>Waits until the condition holds or the time runs out. It pumps no messages: under Mono, painting here
@@ -86,8 +100,16 @@ Public Module Program
         Return made
     End Function
 
+    ''' <summary>Operation and path of each row; a read that meets a row the program's watcher threads are adding is read again.</summary>
     Public Function Rows(ByVal list As ListView) As List(Of String)
-        Return list.Items.Cast(Of ListViewItem).Select(Function(r) r.Text & "|" & r.SubItems(1).Text).ToList()
+        For attempt As Integer = 1 To 10
+            Try
+                Return list.Items.Cast(Of ListViewItem).Select(Function(r) r.Text & "|" & r.SubItems(1).Text).ToList()
+            Catch ex As Exception When attempt < 10
+                Thread.Sleep(20)
+            End Try
+        Next
+        Return Nothing
     End Function
 End Module
 
@@ -98,6 +120,9 @@ Public Class Dialogs
     Public Answer As DialogResult = DialogResult.Yes
     Private running As Boolean = True
     Private ReadOnly answeredAt As New Dictionary(Of Form, Date)
+    Private ReadOnly firstSeen As New Dictionary(Of Form, Date)
+    ''' <summary>How long a window stays open before it is answered.</summary>
+    Public Patience As TimeSpan = TimeSpan.Zero
 
     Public Sub New()
         Dim watcher As New Thread(AddressOf Watch) With {.IsBackground = True}
@@ -108,7 +133,9 @@ Public Class Dialogs
         Do While running
             Try
                 For Each open As Form In Application.OpenForms.Cast(Of Form).ToArray()
-                    If open.Modal AndAlso open.Visible AndAlso Unanswered(open) Then
+                    If Not (open.Modal AndAlso open.Visible) Then
+                        firstSeen.Remove(open)
+                    ElseIf WaitedOut(open) AndAlso Unanswered(open) Then
                         Dim text As FieldInfo = open.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
                         SyncLock Texts
                             Texts.Add(If(text Is Nothing, open.Text, CStr(text.GetValue(open))))
@@ -122,6 +149,12 @@ Public Class Dialogs
             Thread.Sleep(50)
         Loop
     End Sub
+
+    ''' <summary>True once the window has been open for the patience.</summary>
+    Private Function WaitedOut(ByVal window As Form) As Boolean
+        If Not firstSeen.ContainsKey(window) Then firstSeen(window) = Now
+        Return Now >= firstSeen(window).Add(Patience)
+    End Function
 
     ''' <summary>True when the window was not answered in the last half second (Mono shows a folder dialog's window again).</summary>
     Private Function Unanswered(ByVal window As Form) As Boolean

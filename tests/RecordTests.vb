@@ -10,7 +10,7 @@ Public Class RecordTests
     <Fact>
     Public Sub EachEventIsOneRow()
         Dim watched As String = NewFolder()
-        Dim form As Form1 = FolderTests.StartWatching(watched)
+        Dim form As Form1 = StartWatching(watched)
         form.Button开始监控.PerformClick()
         Dim page As String = Path.Combine(watched, "a.aspx")
         File.WriteAllText(page, "page")
@@ -32,7 +32,7 @@ Public Class RecordTests
     Public Sub SubfoldersAreRecordedOnlyWithTheOptionAndExclusionsAreDropped()
         Dim watched As String = NewFolder()
         Dim inner As String = Directory.CreateDirectory(Path.Combine(watched, "inner")).FullName
-        Dim form As Form1 = FolderTests.StartWatching(watched)
+        Dim form As Form1 = StartWatching(watched)
         ClickOn(form.CheckBox包含子目录)
         Assert.Contains("zml=False", File.ReadAllText(IniPath))
         form.WriteINI("Server", "noLB", "skip", IniPath)
@@ -54,7 +54,7 @@ Public Class RecordTests
     <Fact>
     Public Sub RowsAreDeletedAndCleared()
         Dim watched As String = NewFolder()
-        Dim form As Form1 = FolderTests.StartWatching(watched)
+        Dim form As Form1 = StartWatching(watched)
         form.Button开始监控.PerformClick()
         File.WriteAllText(Path.Combine(watched, "one.asp"), "page")
         File.WriteAllText(Path.Combine(watched, "two.asp"), "page")

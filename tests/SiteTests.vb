@@ -29,9 +29,7 @@ Public Class SiteTests
     <Fact>
     Public Sub AFileWithASignatureIsARedSuspiciousRow()
         Dim watched As String = NewFolder()
-        Dim form As Form1 = StartForm1()
-        form.WriteINI("Directory", "ml", watched & "|", IniPath)
-        form = Restart()
+        Dim form As Form1 = StartWatching(watched)
         form.Button开始监控.PerformClick()
         File.WriteAllText(Path.Combine(watched, "shell.php"), "<?php eval(request('x')); ?>")
         Assert.True(Until(Function() Rows(form.ListView1).Any(Function(r) r.Contains("［发现可疑文件］"))))

@@ -20,9 +20,7 @@ Public Class StartTests
     <Fact>
     Public Sub MonitorSettingsAreSavedHandedOnAndFilterTheRecords()
         Dim watched As String = NewFolder()
-        Dim form As Form1 = StartForm1()
-        form.WriteINI("Directory", "ml", watched & "|", IniPath)
-        form = Restart()
+        Dim form As Form1 = StartWatching(watched)
         form.Button监控后缀.PerformClick()
         Dim settings As Form2 = OpenForm(Of Form2)()
         Assert.Equal(".asp|.html|.aspx", settings.TextBox后缀.Text)
