@@ -37,7 +37,6 @@ Public Module Program
         Return form
     End Function
 
-    ''' <summary>Ends the running Form1 and any window it opened, then starts it again.</summary>
     ''' <summary>Form1 started again with these folders saved in its list.</summary>
     Public Function StartWatching(ByVal ParamArray folders() As String) As Form1
         StartForm1().WriteINI("Directory", "ml", String.Join("|", folders) & "|", IniPath)
@@ -54,6 +53,7 @@ Public Module Program
         End Using
     End Sub
 
+    ''' <summary>Ends the running Form1 and any window it opened, then starts it again.</summary>
     Public Function Restart() As Form1
         CloseAll()
         Return StartForm1()
