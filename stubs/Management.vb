@@ -24,7 +24,6 @@ Namespace Global.System.Management
                 properties("IPEnabled") = adapter.OperationalStatus = OperationalStatus.Up AndAlso hasIPv4
                 Dim mac As Byte() = adapter.GetPhysicalAddress().GetAddressBytes()
                 properties("MACAddress") = String.Join(":", mac.Select(Function(b) b.ToString("X2")))
-                properties("Description") = adapter.Description
                 found.Add(New ManagementObject(properties))
             Next
             Return found
