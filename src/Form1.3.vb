@@ -298,7 +298,6 @@ Partial Public Class Form1
                     If System.IO.Directory.Exists(ListBox监控目录.Items(i).ToString) = False Then
                         MessageBox.Show("选择的不是一个文件夹", "信息提示", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Else
-                        监控目录列表 = 监控目录列表 + ListBox监控目录.Items(i).ToString + "|"
                         监控(ListBox监控目录.Items(i).ToString)
                     End If
                 End If

@@ -71,6 +71,7 @@ Partial Public Class Form1
 
             path = Application.StartupPath & "\server.ini"
             Dim bcml As String = GetINI("Directory", "ml", "", path)
+            监控目录列表 = bcml
             Dim ary_str() As String
             ' ml holds directories separated by "|". Blank and whitespace-only entries are
             ' skipped, so an empty ml adds nothing.

@@ -10,17 +10,22 @@ Public Class FolderTests
     End Sub
 
     <Fact>
-    Public Sub AnAddedFolderIsSavedAndAListedOneIsRefused()
-        Dim watched As String = NewFolder()
-        Dim form As Form1 = StartForm1()
+    Public Sub AnAddedFolderIsSavedBesideTheSavedOnesOnceAndAListedOneIsRefused()
+        Dim saved As String = NewFolder(), watched As String = NewFolder(), later As String = NewFolder()
+        Dim form As Form1 = StartWatching(saved)
         Dialogs.Answer = DialogResult.OK
         ChooseInDialog(form, watched)
         form.Button添加目录.PerformClick()
         Assert.True(Until(Function() form.ListBox监控目录.Items.Contains(watched)))
-        Assert.Contains("ml=" & watched & "|", File.ReadAllText(IniPath))
         form.Button添加目录.PerformClick()
         Assert.True(Dialogs.Saw("你选择的目录以存在."))
-        Assert.Equal(1, form.ListBox监控目录.Items.Count)
+        Assert.Equal(2, form.ListBox监控目录.Items.Count)
+        form.Button停止监控.PerformClick()
+        form.Button开始监控.PerformClick()
+        ChooseInDialog(form, later)
+        form.Button添加目录.PerformClick()
+        Assert.True(Until(Function() form.ListBox监控目录.Items.Contains(later)))
+        Assert.Contains("ml=" & saved & "|" & watched & "|" & later & "|" & vbLf, File.ReadAllText(IniPath).Replace(vbCr, ""))
     End Sub
 
     <Fact>
