@@ -17,14 +17,15 @@ Public Class RecordTests
         Assert.True(Until(Function() Count(form, "新增", "a.aspx") > 0))
         File.AppendAllText(page, "more")
         Assert.True(Until(Function() Count(form, "", "a.aspx") > 0))
-        File.Delete(page)
-        Assert.True(Until(Function() Count(form, "删除", "a.aspx") > 0))
-        ' Mono's watcher reports a rename as a new and a deleted file, so the rename is raised as Windows raises it.
-        form.更名文件(Nothing, New RenamedEventArgs(WatcherChangeTypes.Renamed, watched, "c.aspx", "b.aspx"))
+        ' A rename as mv makes it: Mono's File.Move links and unlinks, which its watcher reports as a new and a deleted file.
+        Process.Start("mv", page & " " & Path.Combine(watched, "b.aspx")).WaitForExit()
+        Assert.True(Until(Function() Count(form, "更名", "a.aspx → " & watched & "/b.aspx") > 0))
+        File.Delete(Path.Combine(watched, "b.aspx"))
+        Assert.True(Until(Function() Count(form, "删除", "b.aspx") > 0))
         Until(Function() False, 1)
         Assert.Equal(1, Count(form, "新增", "a.aspx"))
-        Assert.Equal(1, Count(form, "删除", "a.aspx"))
-        Assert.Equal(1, Count(form, "更名", "b.aspx → " & watched & "/c.aspx"))
+        Assert.Equal(1, Count(form, "更名", "a.aspx → " & watched & "/b.aspx"))
+        Assert.Equal(1, Count(form, "删除", "b.aspx"))
         Assert.Equal(Environment.UserName, form.ListView1.Items(0).SubItems(2).Text)
     End Sub
 
