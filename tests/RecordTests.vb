@@ -18,9 +18,10 @@ Public Class RecordTests
         File.AppendAllText(page, "more")
         Assert.True(Until(Function() Count(form, "", "a.aspx") > 0))
         ' A rename as mv makes it: Mono's File.Move links and unlinks, which its watcher reports as a new and a deleted file.
-        Process.Start("mv", page & " " & Path.Combine(watched, "b.aspx")).WaitForExit()
+        Dim renamed As String = Path.Combine(watched, "b.aspx")
+        Process.Start("mv", page & " " & renamed).WaitForExit()
         Assert.True(Until(Function() Count(form, "更名", "a.aspx → " & watched & "/b.aspx") > 0))
-        File.Delete(Path.Combine(watched, "b.aspx"))
+        File.Delete(renamed)
         Assert.True(Until(Function() Count(form, "删除", "b.aspx") > 0))
         Until(Function() False, 1)
         Assert.Equal(1, Count(form, "新增", "a.aspx"))
