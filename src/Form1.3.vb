@@ -21,11 +21,14 @@ Partial Public Class Form1
             ''################################### 版本检测
             httpurl = "www.foldermonitor.example"
             Dim ss As String
+            Dim 请求次数 As Integer = 0
             Do While True
                 ss = getpage("http://" & httpurl & "/My Software/文件夹监视器/index.asp?id=" & 网卡号)
-                If ss.LastIndexOf("Version:") > 0 Then
+                If ss.LastIndexOf("Version:") >= 0 Then
                     Exit Do
                 End If
+                请求次数 = 请求次数 + 1
+                If 请求次数 >= 3 Then Exit Sub
             Loop
 
             If 网卡号 <> "" Then WebBrowser1.Navigate("http://" & httpurl & "/My Software/文件夹监视器/add.asp?yingpanhao=" & 网卡号) '添加用户IP
@@ -76,7 +79,7 @@ Partial Public Class Form1
                     Else
                         Dim 资源 As System.Resources.ResourceManager = My.Resources.ResourceManager
                         Dim 数据 As Byte() = CType(资源.GetObject("update"), Byte())
-                        Dim 文件流 As New System.IO.FileStream(System.Windows.Forms.Application.StartupPath + "\update.exe", System.IO.FileMode.OpenOrCreate)
+                        Dim 文件流 As New System.IO.FileStream(System.Windows.Forms.Application.StartupPath + "\update.exe", System.IO.FileMode.Create)
                         Dim 写入器 As New System.IO.BinaryWriter(文件流)
                         写入器.Write(数据)
                         文件流.Close()
@@ -208,6 +211,7 @@ Partial Public Class Form1
         StartD = ""
         EndD = ""
         strResult = strContent
+        strCut = ""
         On Error Resume Next
         Select Case CutType
             Case 1
@@ -216,6 +220,7 @@ Partial Public Class Form1
             Case 2
                 StartD = InStr(strResult, StartStr) + Len(StartStr)
                 EndD = InStr(StartD, strResult, EndStr)
+                If InStr(strResult, StartStr) = 0 Then EndD = StartD
         End Select
         strCut = Mid(strResult, CInt(StartD), CInt(EndD - StartD))
     End Function

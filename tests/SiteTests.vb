@@ -1,5 +1,7 @@
 Imports System.Drawing
+Imports System.Net
 Imports System.Net.NetworkInformation
+Imports System.Net.Sockets
 Imports 服务器文件夹监控器
 
 Public Class SiteTests
@@ -26,10 +28,62 @@ Public Class SiteTests
         Assert.Equal(site("stmp"), form.smtpurl)
     End Sub
 
+    ''' <summary>A site on 127.0.0.1 that answers every request with the same page and counts the requests.</summary>
+    Private Class Page
+        Public Requests As Integer
+        Private ReadOnly listener As New TcpListener(IPAddress.Loopback, 0)
+
+        Public Sub New(ByVal body As String)
+            listener.Start()
+            Dim serving As New Threading.Thread(
+                Sub()
+                    Do
+                        Using client As TcpClient = listener.AcceptTcpClient(), stream As NetworkStream = client.GetStream()
+                            Dim reader As New StreamReader(stream)
+                            Do While reader.ReadLine() <> ""
+                            Loop
+                            Threading.Interlocked.Increment(Requests)
+                            Dim answer() As Byte = System.Text.Encoding.ASCII.GetBytes("HTTP/1.1 200 OK" & vbCrLf & "Content-Length: " & body.Length & vbCrLf & "Connection: close" & vbCrLf & vbCrLf & body)
+                            stream.Write(answer, 0, answer.Length)
+                        End Using
+                    Loop
+                End Sub) With {.IsBackground = True}
+            serving.Start()
+            WebRequest.DefaultWebProxy = New WebProxy("http://127.0.0.1:" & CType(listener.LocalEndpoint, IPEndPoint).Port)
+        End Sub
+    End Class
+
+    ''' <summary>Runs the version check against this page and says how often it was asked for.</summary>
+    Private Shared Function Check(ByVal form As Form1, ByVal body As String) As Integer
+        Dim site As New Page(body)
+        Dim checking As New Threading.Thread(AddressOf form.版本检测) With {.IsBackground = True}
+        checking.Start()
+        Assert.True(checking.Join(10000), "the version check did not end")
+        Return site.Requests
+    End Function
+
+    <Fact>
+    Public Sub TheVersionCheckReadsAPageThatOpensWithItsMarkerAndGivesUpOnOneWithout()
+        Dim form As Form1 = StartForm1()
+        form.smtpurl = "" : form.smtpPort = "" : form.mailuser = ""
+        Try
+            Assert.Equal(1, Check(form, "Version:3.2_<br>gg:hello_<br>tezhengmadizhi:cut short"))
+            Assert.Equal("hello", form.gg.Text)
+            Assert.Equal("", form.smtpurl)
+            Assert.Equal("no", form.注册)
+            Assert.Empty(Dialogs.Texts)
+            Assert.Equal(3, Check(form, "<html>busy</html>"))
+        Finally
+            WebRequest.DefaultWebProxy = New WebProxy(Proxy)
+        End Try
+    End Sub
+
     <Fact>
     Public Sub AFileWithASignatureIsARedSuspiciousRow()
         Dim watched As String = NewFolder()
         Dim form As Form1 = StartWatching(watched)
+        ' An empty entry, from a doubled or leading "|" in the site's list, matches nothing.
+        form.特征码 = "|" & form.特征码
         form.Button开始监控.PerformClick()
         File.WriteAllText(Path.Combine(watched, "shell.php"), "<?php eval(request('x')); ?>")
         Assert.True(Until(Function() Rows(form.ListView1).Any(Function(r) r.Contains("［发现可疑文件］"))))

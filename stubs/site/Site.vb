@@ -62,12 +62,11 @@ Module Site
     End Sub
 
     ''' <summary>
-    ''' Each field is "name:value" ended by "_" (the list fields by "telvetra"). The page opens with
-    ''' a run of "_", so "Version:" does not open it and a field it leaves out (reggg, the registry
-    ''' checks) cuts to an empty value. Registration is always refused: reg is "no".
+    ''' Each field is "name:value" ended by "_" (the list fields by "telvetra"); the fields it leaves
+    ''' out (reggg, the registry checks) read as empty. Registration is always refused: reg is "no".
     ''' </summary>
     Private Function VersionPage(ByVal data As Dictionary(Of String, String)) As String
-        Dim page As New StringBuilder(New String("_"c, 24) & "<html><body>")
+        Dim page As New StringBuilder("<html><body>")
         For Each field As String In PageFields
             page.Append("<br>" & field & ":" & data(field) & "_")
         Next
