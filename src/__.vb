@@ -76,9 +76,8 @@ Module 模块
         Dim chklist() As String = 特征码.ToLower.Split("|"c)
         content = content.ToLower
         For Each i As String In chklist
-            ' An empty keyword, from "a||b" or a trailing "|", is found in any content, so it
-            ' always matches.
-            If content.IndexOf(i) > -1 Then
+            ' An empty keyword, from "a||b" or a trailing "|", is passed over.
+            If i <> "" AndAlso content.IndexOf(i) > -1 Then
                 chk = True
                 Exit For
             End If
@@ -95,7 +94,7 @@ Module 模块
         Dim chklist() As String = 特征码.ToLower.Split("|"c)
         content = content.ToLower
         For Each i As String In chklist
-            If content.IndexOf(i) > -1 Then
+            If i <> "" AndAlso content.IndexOf(i) > -1 Then
                 chk = i
                 Exit For
             End If
@@ -110,7 +109,8 @@ Module 模块
         Dim Buffer As Byte(), BytesRead As Integer, TotalBytesRead As Long
         Response = Request.GetResponse()
         total = Response.ContentLength
-        Prog.Maximum = total
+        ' A server that sends no length (a chunked answer) gives -1: the bar is then left as it is.
+        If total > 0 Then Prog.Maximum = total
         kk.Text = "正在下载文件:" & CInt(total / 1024) & " KB"
         Stream = Response.GetResponseStream()
         File = New System.IO.FileStream(Filename, System.IO.FileMode.Create)
@@ -124,10 +124,10 @@ Module 模块
             ' repainting.
             Application.DoEvents()
             File.Write(Buffer, 0, BytesRead)
-            Prog.Value = TotalBytesRead
+            TotalBytesRead = BytesRead + TotalBytesRead
+            If total > 0 Then Prog.Value = TotalBytesRead
             kk.Text = "正在下载文件:" & CInt(TotalBytesRead / 1024) & " KB/" & CInt(total / 1024) & " KB"
             BytesRead = Stream.Read(Buffer, 0, Buffer.Length)
-            TotalBytesRead = BytesRead + TotalBytesRead
         Loop
         File.Close()
         Stream.Close()
@@ -283,6 +283,8 @@ Module 模块
                 objfso.SetAccessControl(objACL)
 
         End Select
+        ' The rule added above takes effect only once the list is written back to the folder.
+        objfso.SetAccessControl(objACL)
 
     End Sub 'addpathPower
 
@@ -290,7 +292,7 @@ Module 模块
         Dim Rights As FileSystemRights
         ' Any other letter leaves Rights at zero.
         If UCase(UserRights) = "R" Then
-            Rights = FileSystemRights.ReadExtendedAttributes
+            Rights = FileSystemRights.Read
         ElseIf UCase(UserRights) = "C" Then
             Rights = FileSystemRights.ChangePermissions
         ElseIf UCase(UserRights) = "F" Then
