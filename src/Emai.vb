@@ -119,7 +119,7 @@ Public Class Emai
                 ' Integer arithmetic, so anything above 35791 minutes overflows. The INI keys
                 ' already written above stay saved.
                 Form1.Timer发送邮件.Interval = CInt(TextBox每隔.Text.Trim) * 60 * 1000
-                Form1.邮箱方式.Text = "每隔:" & CInt(TextBox每隔.Text.Trim) * 60 * 1000
+                Form1.邮箱方式.Text = "每隔:" & CInt(TextBox每隔.Text.Trim) & "分 发送邮件"
             Else
                 Form1.Timer发送邮件.Enabled = False
             End If
@@ -185,11 +185,12 @@ Public Class Emai
     Private Sub TextBox每隔_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox每隔.KeyUp
         Dim Str1 As String = ""
         ' This handler runs after the key has already changed the text. Any key outside the listed
-        ' codes (digit row, keypad digits, Backspace, Insert, Delete) clears the whole box rather
+        ' codes (digit row, keypad digits, and the keys below the digits that type nothing: Backspace,
+        ' Tab, Enter, Shift, the arrows, Home, End, Insert, Delete) clears the whole box rather
         ' than just removing the last character.
         If (e.KeyValue > &H2F And e.KeyValue < &H3A) Or _
         (e.KeyValue > &H5F And e.KeyValue < &H6A) Or _
-        e.KeyValue = &H8 Or e.KeyValue = &H2D Or e.KeyValue = &H2E Then
+        (e.KeyValue < &H30 And e.KeyValue <> &H20) Then
             Str1 = Me.TextBox每隔.Text
         Else
             Me.TextBox每隔.Text = ""
@@ -204,7 +205,7 @@ Public Class Emai
         ' field.
         If (e.KeyValue > &H2F And e.KeyValue < &H3A) Or _
         (e.KeyValue > &H5F And e.KeyValue < &H6A) Or _
-        e.KeyValue = &H8 Or e.KeyValue = &H2D Or e.KeyValue = &H2E Then
+        (e.KeyValue < &H30 And e.KeyValue <> &H20) Then
             Str1 = Me.TextBox每天时.Text
         Else
             Me.TextBox每天时.Text = ""
@@ -219,7 +220,7 @@ Public Class Emai
         ' field.
         If (e.KeyValue > &H2F And e.KeyValue < &H3A) Or _
         (e.KeyValue > &H5F And e.KeyValue < &H6A) Or _
-        e.KeyValue = &H8 Or e.KeyValue = &H2D Or e.KeyValue = &H2E Then
+        (e.KeyValue < &H30 And e.KeyValue <> &H20) Then
             Str1 = Me.TextBox每天分.Text
         Else
             Me.TextBox每天分.Text = ""

@@ -322,6 +322,7 @@ Partial Public Class Form1
                     Dim f1 As StreamReader
                     f1 = File.OpenText(路径)
                     网卡号 = f1.ReadToEnd.ToString
+                    f1.Close()
                 Else
                     网卡号 = "TELVETRA-" & Year(Now()) & DateAndTime.Day(Now()) & Month(Now()) & Hour(Now()) & Minute(Now()) & Second(Now())
                     IO.File.WriteAllText(路径, 网卡号)

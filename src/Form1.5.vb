@@ -8,7 +8,7 @@ Partial Public Class Form1
     '----------------发送邮件设置----------------------------
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
-            Shell("regsvr32 " & Application.StartupPath & "\Jamil.dll /s", AppWinStyle.Hide)
+            Shell("regsvr32 """ & Application.StartupPath & "\Jamil.dll"" /s", AppWinStyle.Hide)
             ToolTip1.SetToolTip(TextBox反馈内容, "在这里填写要反馈的内容.")
             Timer定时检测版本.Enabled = True
             ' 1,800,000 ms is 30 minutes.
@@ -304,7 +304,7 @@ Partial Public Class Form1
             Return
         End If
 
-        Dim couber As String = "http://" & httpurl & "/My Software/文件夹监视器/addfk.asp?fk=" & TextBox反馈内容.Text.Trim & "&QQ=" & QQ.Text.Trim & "&yingpanhao=" & 网卡号
+        Dim couber As String = "http://" & httpurl & "/My Software/文件夹监视器/addfk.asp?fk=" & System.Web.HttpUtility.UrlEncode(TextBox反馈内容.Text.Trim, System.Text.Encoding.GetEncoding("gb2312")) & "&QQ=" & QQ.Text.Trim & "&yingpanhao=" & 网卡号
 
 
         Me.WebBrowser1.Navigate(couber)
@@ -358,9 +358,8 @@ Partial Public Class Form1
                 Me.ListView日志.Items.Clear()
                 Thread.Sleep(200)
                 Dim str As String
-                ' The file name is the date's current-culture string form, so log file names
-                ' follow the machine's regional date format.
-                str = Application.StartupPath & "\log\" & Now.Date & ".txt"
+                ' The file name is the date as yyyy-MM-dd, whatever the machine's regional date format.
+                str = Application.StartupPath & "\log\" & Format(Now, "yyyy-MM-dd") & ".txt"
                 Dim logexits As Boolean = My.Computer.FileSystem.FileExists(str)
                 If logexits = False Then
                     Dim fso As FileInfo = New FileInfo(str)
@@ -529,13 +528,10 @@ Partial Public Class Form1
                 ' check matches during 23:00.
                 If tmhou = CInt(邮件时) And tmmini = CInt(邮件分) Then
                     Call 发送邮件()
-                    ' After one daily send the timer is switched off, so no further daily mail
-                    ' goes out until it is enabled again.
-                    Timer每天时间.Enabled = False
+                    监控数量 = Me.ListView1.Items.Count
                 End If
 
             End If
-            监控数量 = Me.ListView1.Items.Count
         End If
     End Sub
     Private Sub Button重启iis_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button重启IIS.Click

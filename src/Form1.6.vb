@@ -52,6 +52,8 @@ Partial Public Class Form1
     End Structure
     '内存管理界面
     Public Sub 内存管理a()
+        ' Started on its own thread by Button2; the readings are shown from the UI thread.
+        If Me.InvokeRequired Then Me.Invoke(New MethodInvoker(AddressOf 内存管理a)) : Exit Sub
         Try
             Dim utl As Integer = 0, num As Integer = 0
             Dim id As String = "Win32_Processor"
@@ -73,7 +75,7 @@ Partial Public Class Form1
             GlobalMemoryStatus(MemInfo)
             Label内存管理.Text = MemInfo.dwMemoryLoad.ToString & "%的内存正在使用"
             ' Bytes to MB, e.g. 2147483648 / 1024 / 1024 = 2048.
-            Label内存管理.Text = "可用：" & CInt((MemInfo.dwAvailPhys / 1024 / 1024)) & "MB 总内存：" & CInt((MemInfo.dwTotalPhys / 1024 / 1024)) & "MB"
+            Label内存管理.Text &= " 可用：" & CInt((MemInfo.dwAvailPhys / 1024 / 1024)) & "MB 总内存：" & CInt((MemInfo.dwTotalPhys / 1024 / 1024)) & "MB"
             ProgressBar内存管理.Maximum = 100
             ProgressBar内存管理.Value = CInt(MemInfo.dwMemoryLoad)
 
@@ -92,7 +94,7 @@ Partial Public Class Form1
         Thread.Sleep(200)
         Dim printTxt As String, myFile As FileInfo, sw As StreamWriter, i As Integer
         Dim isExists As Boolean, reader As String, write As StreamWriter
-        Dim file1 As String = Application.StartupPath & "\log\" & Now.Date & ".txt"
+        Dim file1 As String = Application.StartupPath & "\log\" & Format(Now, "yyyy-MM-dd") & ".txt"
         isExists = My.Computer.FileSystem.FileExists(file1)
         ' Only a new daily file gets the header line.
         If Not isExists Then

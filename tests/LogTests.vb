@@ -8,7 +8,7 @@ Public Class LogTests
     <InlineData("direct", "tray")>
     <InlineData("tray", "direct")>
     Public Sub BothExitsWriteTheDaysRowsThatTheLogCenterShows(ByVal first As String, ByVal second As String)
-        Dim day As String = Path.Combine(Folder, "log", Now.Date & ".txt")
+        Dim day As String = Path.Combine(Folder, "log", Format(Now, "yyyy-MM-dd") & ".txt")
         File.Delete(day)
         RunChild(first, "新增|/srv/a.asp|", "|/srv/b.asp|报警")
         RunChild(second, "删除|/srv/c.asp|")

@@ -24,6 +24,11 @@ Public Class MailTests
         Dim form As Form1 = StartForm1()
         form.注册 = "yes"
         Dim settings As Emai = OpenSettings(form)
+        settings.TextBox每隔.Text = "45"
+        Raise(settings.TextBox每隔, "OnKeyUp", New KeyEventArgs(Keys.Left))
+        Assert.Equal("45", settings.TextBox每隔.Text)
+        Raise(settings.TextBox每隔, "OnKeyUp", New KeyEventArgs(Keys.X))
+        Assert.Equal("", settings.TextBox每隔.Text)
         Dim checks = {({"", "30", "8", "0"}, "请输入你的收件地址"), ({"boss", "30", "8", "0"}, "你输入的邮箱地址错误"),
                       ({"boss@example.com", "29", "8", "0"}, "间隔时间不能小于30分钟"), ({"boss@example.com", "30", "24", "0"}, "每天的时间时不能大于24小时"),
                       ({"boss@example.com", "30", "8", "60"}, "每天的时间分不能大于60分.")}
@@ -88,11 +93,15 @@ Public Class MailTests
         Assert.Equal(1, smtp.Count())
 
         form.添加("新增", Path.Combine(watched, "daily.asp"), "")
-        form.邮件时 = CStr(Now.Hour)
+        form.Timer每天时间.Enabled = True
+        form.邮件时 = CStr((Now.Hour + 1) Mod 24)
         form.邮件分 = CStr(Now.Minute)
+        form.每天发邮件()
+        form.邮件时 = CStr(Now.Hour)
         form.每天发邮件()
         Assert.True(Until(Function() smtp.Count() = 2))
         Assert.Contains("daily.asp", smtp.Messages(1))
+        Assert.True(form.Timer每天时间.Enabled)
     End Sub
 
     <Fact>

@@ -48,6 +48,8 @@ Public Module Program
         Prepare()
         Dim start As New ProcessStartInfo("mono", """" & Path.Combine(Folder, "Tests.exe") & """ " & String.Join(" ", args.Select(Function(a) """" & a & """"))) With {.UseShellExecute = False}
         start.EnvironmentVariables("http_proxy") = Proxy
+        ' A culture whose short date holds slashes, as most do.
+        start.EnvironmentVariables("LANG") = "en_US.UTF-8"
         Using child As Process = Process.Start(start)
             Assert.True(child.WaitForExit(30000), "the child did not end")
         End Using
@@ -87,6 +89,11 @@ Public Module Program
     ''' <summary>A click as the user makes it, for controls without PerformClick (a check box toggles first).</summary>
     Public Sub ClickOn(ByVal control As Control)
         GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(control, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>Raises an event through the control's own On… method, as its window does.</summary>
+    Public Sub Raise(ByVal target As Object, ByVal method As String, ByVal args As EventArgs)
+        target.GetType().GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, {args})
     End Sub
 
     Public Function OpenForm(Of T As Form)() As T

@@ -1,12 +1,7 @@
-Imports System.Reflection
 Imports 服务器文件夹监控器
 
 Public Class WindowTests
     Inherits ProgramTest
-
-    Private Shared Sub Raise(ByVal target As Object, ByVal method As String, ByVal args As EventArgs)
-        target.GetType().GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, {args})
-    End Sub
 
     <Fact>
     Public Sub FeedbackTakesDigitsNeedsQQAndTextAndThanksTheUser()
