@@ -23,7 +23,7 @@ Public Module Program
         site.StandardOutput.ReadLine()
         Proxy = "http://127.0.0.1:" & port
         WebRequest.DefaultWebProxy = New WebProxy(Proxy)
-        AddHandler AppDomain.CurrentDomain.DomainUnload, Sub() site.Kill()
+        AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() site.Kill()
         ' Message boxes that the program's watcher threads open after their test has ended are closed too.
         sweeper = New Dialogs() With {.Patience = TimeSpan.FromSeconds(2), .Answer = DialogResult.OK}
     End Sub
