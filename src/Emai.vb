@@ -157,7 +157,7 @@ Public Class Emai
             Form1.mailuser = TextBox登录用户.Text.Trim
             '保存登录密码
             WriteINI("Email", "stmppass", TextBox登录密码.Text.Trim, Inifile)
-            Form1.maipass = TextBox登录密码.Text.Trim
+            Form1.mailpass = TextBox登录密码.Text.Trim
 
             '设置成功
             MsgBox("邮件发送设置成功")

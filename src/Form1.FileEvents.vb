@@ -6,20 +6,20 @@ Imports System.Threading
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    Public Sub 更名文件(ByVal source As Object, ByVal ByVale As System.IO.RenamedEventArgs)
+    Public Sub 更名文件(ByVal source As Object, ByVal e As System.IO.RenamedEventArgs)
         Try
-            Dim ra1(), ra2() As Object
-            Dim r1, 内容 As String
-            Dim r2 As Integer
-            Dim a, b, c, d, e As Integer
+            Dim 后缀数组(), 排除数组() As Object
+            Dim 文件路径, 内容 As String
+            Dim 排除标识 As Integer
+            Dim a, b, c As Integer
             Dim 检查木马特征类型 As String
-            r2 = 0
-            r1 = ByVale.FullPath.ToString
+            排除标识 = 0
+            文件路径 = e.FullPath.ToString
             内容 = ""
             Try
                 Dim 获取后缀 As String = ""
                 Dim 文件内容 As String = ""
-                获取后缀 = System.IO.Path.GetExtension(r1)
+                获取后缀 = System.IO.Path.GetExtension(文件路径)
                 检查木马特征类型 = ""
                 Dim 木马监控后缀安分隔符分隔() As String = 木马监控后缀.Split("|")
                 For a = 0 To 木马监控后缀安分隔符分隔.Length - 1
@@ -30,31 +30,30 @@ Partial Public Class Form1
                 Next
                 If 检查木马特征类型 = "是" Then
                     Dim 次数 As Integer = 0
-                    While IsFileInUse(r1)
+                    While IsFileInUse(文件路径)
                         Threading.Thread.Sleep(2000)
                         次数 = 次数 + 1
                         If 次数 > 60 Then
                             Exit While
                         End If
                     End While
-                    Dim enc As System.Text.Encoding = GetEncodingOfFile(r1)
+                    Dim enc As System.Text.Encoding = GetEncodingOfFile(文件路径)
                     If enc Is Nothing Then
                         enc = System.Text.Encoding.Default
                     End If
-                    文件内容 = My.Computer.FileSystem.ReadAllText(r1, enc)
+                    文件内容 = My.Computer.FileSystem.ReadAllText(文件路径, enc)
                     If Not chkcontent2(文件内容, 特征码).ToString = "" Then
                         NotifyIcon1.BalloonTipIcon = ToolTipIcon.Error
                         NotifyIcon1.BalloonTipTitle = "剑儿服务器监控器提醒"
-                        NotifyIcon1.BalloonTipText = "发现木马特征:  " & chkcontent2(文件内容, 特征码).ToString & Chr(13) & Chr(10) & "路径: " & r1
+                        NotifyIcon1.BalloonTipText = "发现木马特征:  " & chkcontent2(文件内容, 特征码).ToString & vbCrLf & "路径: " & 文件路径
                         NotifyIcon1.ShowBalloonTip(2000)
                         内容 = "报警"
-                        添加("", r1, 内容)
+                        添加("", 文件路径, 内容)
                         Timer1.Enabled = True
                         标识 = 1
                         If CheckBox改名保护.Checked = True Then
-                            Dim r11 As String = r1
-                            File.Move(r11, r1 & "保护改名" & date.Now.Year & date.Now.Hour & date.Now.Minute & date.Now.Second & date.Now.Millisecond & ".TXT")
-                            r1 = r1 & "保护改名" & date.Now.Year & date.Now.Hour & date.Now.Minute & date.Now.Second & date.Now.Millisecond & ".TXT"
+                            File.Move(文件路径, 文件路径 & "保护改名" & date.Now.Year & date.Now.Hour & date.Now.Minute & date.Now.Second & date.Now.Millisecond & ".TXT")
+                            文件路径 = 文件路径 & "保护改名" & date.Now.Year & date.Now.Hour & date.Now.Minute & date.Now.Second & date.Now.Millisecond & ".TXT"
                         End If
                         If CheckBox木马特征.Checked = True And 收件人.ToString <> "" And Timer木马特征.Enabled = False Then
                             Dim a邮件 As New Thread(AddressOf 发送邮件)
@@ -65,25 +64,25 @@ Partial Public Class Form1
                     End If
                 End If
             Catch ex As Exception
-                MsgBox(ex.Message + Chr(13) + Chr(10) + ex.StackTrace)
+                MsgBox(ex.Message + vbCrLf + ex.StackTrace)
             End Try
-            ra1 = 过虑列表.Split("|")
-            ra2 = 过虑列表no.Split("|")
+            后缀数组 = 过虑列表.Split("|")
+            排除数组 = 过虑列表no.Split("|")
             If 过虑列表no.ToString <> "" Then
-                For c = 0 To ra2.Length - 1
-                    If ByVale.FullPath.ToString.LastIndexOf(ra2(c).ToString) > 0 And ra2(c).ToString <> "" Then
-                        r2 = 1
+                For c = 0 To 排除数组.Length - 1
+                    If e.FullPath.ToString.LastIndexOf(排除数组(c).ToString) > 0 And 排除数组(c).ToString <> "" Then
+                        排除标识 = 1
                         Exit Sub
                     End If
                 Next
             End If
-            If r2 = 1 Then Exit Sub
-            If 过虑列表.ToString <> "" And r2 = 0 Then
-                For b = 0 To ra1.Length - 1
-                    If ra1(b).ToString <> "" Then
-                        If ByVale.FullPath.ToString.LastIndexOf(ra1(b).ToString) > 0 Then
+            If 排除标识 = 1 Then Exit Sub
+            If 过虑列表.ToString <> "" And 排除标识 = 0 Then
+                For b = 0 To 后缀数组.Length - 1
+                    If 后缀数组(b).ToString <> "" Then
+                        If e.FullPath.ToString.LastIndexOf(后缀数组(b).ToString) > 0 Then
 
-                            添加("更名", ByVale.OldFullPath & " → " & ByVale.FullPath.ToString, 内容)
+                            添加("更名", e.OldFullPath & " → " & e.FullPath.ToString, 内容)
                             Timer1.Enabled = True
                             标识 = 1
                             Exit For
@@ -91,39 +90,39 @@ Partial Public Class Form1
                     End If
                 Next
             Else
-                添加("更名", ByVale.OldFullPath & " → " & ByVale.FullPath.ToString, 内容)
+                添加("更名", e.OldFullPath & " → " & e.FullPath.ToString, 内容)
                 Timer1.Enabled = True
                 标识 = 1
             End If
         Catch ex As Exception
-            MsgBox(ex.Message + Chr(13) + Chr(10) + ex.StackTrace)
+            MsgBox(ex.Message + vbCrLf + ex.StackTrace)
         End Try
     End Sub
 
-    Public Sub 新建文件(ByVal source As Object, ByVal ByVale As System.IO.FileSystemEventArgs)
+    Public Sub 新建文件(ByVal source As Object, ByVal e As System.IO.FileSystemEventArgs)
         Try
-            Dim r2 As Integer = 0
-            Dim r1 As String = ByVale.FullPath.ToString
+            Dim 排除标识 As Integer = 0
+            Dim 文件路径 As String = e.FullPath.ToString
             Dim 特征码 As String = ""
-            Dim ra1() As Object = 过虑列表.Split("|")
-            Dim ra2() As Object = 过虑列表no.Split("|")
+            Dim 后缀数组() As Object = 过虑列表.Split("|")
+            Dim 排除数组() As Object = 过虑列表no.Split("|")
             Dim a, b As Integer
             If 过虑列表no.ToString <> "" Then
-                For a = 0 To ra2.Length - 1
-                    If ByVale.FullPath.ToString.LastIndexOf(ra2(a).ToString) > 0 And ra2(a).ToString <> "" Then
-                        r2 = 1
+                For a = 0 To 排除数组.Length - 1
+                    If e.FullPath.ToString.LastIndexOf(排除数组(a).ToString) > 0 And 排除数组(a).ToString <> "" Then
+                        排除标识 = 1
                         Exit Sub
                     End If
                 Next
             End If
-            If r2 = 1 Then Exit Sub
-            If 过虑列表.ToString <> "" And r2 = 0 Then
-                For b = 0 To ra1.Length - 1
-                    If ra1(b).ToString <> "" Then
-                        If ByVale.FullPath.ToString.LastIndexOf(ra1(b).ToString) > 0 Then
-                            If ByVale.FullPath.ToString.LastIndexOf("\Recycled") > 0 Or ByVale.FullPath.ToString.LastIndexOf("\RECYCLER") > 0 Then
+            If 排除标识 = 1 Then Exit Sub
+            If 过虑列表.ToString <> "" And 排除标识 = 0 Then
+                For b = 0 To 后缀数组.Length - 1
+                    If 后缀数组(b).ToString <> "" Then
+                        If e.FullPath.ToString.LastIndexOf(后缀数组(b).ToString) > 0 Then
+                            If e.FullPath.ToString.LastIndexOf("\Recycled") > 0 Or e.FullPath.ToString.LastIndexOf("\RECYCLER") > 0 Then
                             Else
-                                添加("新增", ByVale.FullPath.ToString, 特征码)
+                                添加("新增", e.FullPath.ToString, 特征码)
                                 Timer1.Enabled = True
                                 标识 = 1
                                 Exit For
@@ -132,32 +131,32 @@ Partial Public Class Form1
                     End If
                 Next
             Else
-                添加("新增", ByVale.FullPath.ToString, 特征码)
+                添加("新增", e.FullPath.ToString, 特征码)
                 Timer1.Enabled = True
                 标识 = 1
             End If
         Catch ex As Exception
-            MsgBox(ex.Message + Chr(13) + Chr(10) + ex.StackTrace)
+            MsgBox(ex.Message + vbCrLf + ex.StackTrace)
         End Try
     End Sub
 
-    Public Sub 修改文件(ByVal source As Object, ByVal ByVale As System.IO.FileSystemEventArgs)
-        Dim r1 As String = ByVale.FullPath.ToString
-        Dim r2, a, b, c As Integer
+    Public Sub 修改文件(ByVal source As Object, ByVal e As System.IO.FileSystemEventArgs)
+        Dim 文件路径 As String = e.FullPath.ToString
+        Dim 排除标识, a, b, c As Integer
         Try
             次数 = 次数 + 1
             If 次数 > 1 Then
                 次数 = 0
                 标识 = 0
             End If
-            r2 = 0
+            排除标识 = 0
             Dim 检查木马特征类型 As String
             If 标识 = 0 Then
                 Dim 内容 As String = ""
                 Try
                     Dim 获取后缀 As String = ""
                     Dim 文件内容 As String = ""
-                    获取后缀 = System.IO.Path.GetExtension(r1)
+                    获取后缀 = System.IO.Path.GetExtension(文件路径)
                     检查木马特征类型 = ""
                     Dim 木马监控后缀安分隔符分隔() As String = 木马监控后缀.Split("|")
                     For a = 0 To 木马监控后缀安分隔符分隔.Length - 1
@@ -168,31 +167,30 @@ Partial Public Class Form1
                     Next
                     If 检查木马特征类型 = "是" Then
                         Dim 次数 As Integer = 0
-                        While IsFileInUse(r1)
+                        While IsFileInUse(文件路径)
                             Threading.Thread.Sleep(2000)
                             次数 = 次数 + 1
                             If 次数 > 60 Then
                                 Exit While
                             End If
                         End While
-                        Dim enc As System.Text.Encoding = GetEncodingOfFile(r1)
+                        Dim enc As System.Text.Encoding = GetEncodingOfFile(文件路径)
                         If enc Is Nothing Then
                             enc = System.Text.Encoding.Default
                         End If
-                        文件内容 = My.Computer.FileSystem.ReadAllText(r1, enc)
+                        文件内容 = My.Computer.FileSystem.ReadAllText(文件路径, enc)
                         If Not chkcontent2(文件内容, 特征码).ToString = "" Then
                             NotifyIcon1.BalloonTipIcon = ToolTipIcon.Error
                             NotifyIcon1.BalloonTipTitle = "剑儿服务器监控器提醒"
-                            NotifyIcon1.BalloonTipText = "发现木马特征:  " & chkcontent2(文件内容, 特征码).ToString & Chr(13) & Chr(10) & "路径: " & r1
+                            NotifyIcon1.BalloonTipText = "发现木马特征:  " & chkcontent2(文件内容, 特征码).ToString & vbCrLf & "路径: " & 文件路径
                             NotifyIcon1.ShowBalloonTip(2000)
                             内容 = "报警"
-                            添加("", r1, 内容)
+                            添加("", 文件路径, 内容)
                             Timer1.Enabled = True
                             标识 = 1
                             If CheckBox改名保护.Checked = True Then
-                                Dim r11 As String = r1
-                                File.Move(r11, r1 & "保护改名" & date.Now.Year & date.Now.Hour & date.Now.Minute & date.Now.Second & date.Now.Millisecond & ".TXT")
-                                r1 = r1 & "保护改名" & date.Now.Year & date.Now.Hour & date.Now.Minute & date.Now.Second & date.Now.Millisecond & ".TXT"
+                                File.Move(文件路径, 文件路径 & "保护改名" & date.Now.Year & date.Now.Hour & date.Now.Minute & date.Now.Second & date.Now.Millisecond & ".TXT")
+                                文件路径 = 文件路径 & "保护改名" & date.Now.Year & date.Now.Hour & date.Now.Minute & date.Now.Second & date.Now.Millisecond & ".TXT"
                             End If
                             If CheckBox木马特征.Checked = True And 收件人.ToString <> "" And Timer木马特征.Enabled = False Then
                                 Dim a邮件 As New Thread(AddressOf 发送邮件)
@@ -203,25 +201,25 @@ Partial Public Class Form1
                         End If
                     End If
                 Catch ex As Exception
-                    MsgBox(ex.Message + Chr(13) + Chr(10) + ex.StackTrace)
+                    MsgBox(ex.Message + vbCrLf + ex.StackTrace)
                 End Try
-                Dim ra1() As Object = 过虑列表.Split("|")
-                Dim ra2() As Object = 过虑列表no.Split("|")
+                Dim 后缀数组() As Object = 过虑列表.Split("|")
+                Dim 排除数组() As Object = 过虑列表no.Split("|")
                 If 过虑列表no.ToString <> "" Then
-                    For b = 0 To ra2.Length - 1
-                        If ByVale.FullPath.ToString.LastIndexOf(ra2(b).ToString) > 0 And ra2(b).ToString <> "" Then
-                            r2 = 1
+                    For b = 0 To 排除数组.Length - 1
+                        If e.FullPath.ToString.LastIndexOf(排除数组(b).ToString) > 0 And 排除数组(b).ToString <> "" Then
+                            排除标识 = 1
                             Exit Sub
                         End If
                     Next
                 End If
-                If r2 = 1 Then Exit Sub
+                If 排除标识 = 1 Then Exit Sub
                 If 过虑列表.ToString <> "" Then
-                    For c = 0 To ra1.Length - 1
-                        If ra1(c).ToString <> "" Then
-                            If ByVale.FullPath.ToString.LastIndexOf(ra1(c).ToString) > 0 Then
+                    For c = 0 To 后缀数组.Length - 1
+                        If 后缀数组(c).ToString <> "" Then
+                            If e.FullPath.ToString.LastIndexOf(后缀数组(c).ToString) > 0 Then
 
-                                添加("", r1, 内容)
+                                添加("", 文件路径, 内容)
                                 Timer1.Enabled = True
                                 标识 = 1
                                 Exit Sub
@@ -229,7 +227,7 @@ Partial Public Class Form1
                         End If
                     Next
                 Else
-                    添加("", r1, 内容)
+                    添加("", 文件路径, 内容)
                     Timer1.Enabled = True
                     标识 = 1
                 End If
@@ -237,31 +235,31 @@ Partial Public Class Form1
                 Exit Sub
             End If
         Catch ex As Exception
-            MsgBox(ex.Message + Chr(13) + Chr(10) + ex.StackTrace)
+            MsgBox(ex.Message + vbCrLf + ex.StackTrace)
         End Try
 
     End Sub
 
-    Public Sub 删除文件(ByVal source As Object, ByVal ByVale As System.IO.FileSystemEventArgs)
+    Public Sub 删除文件(ByVal source As Object, ByVal e As System.IO.FileSystemEventArgs)
         Try
-            Dim ra1() As Object = 过虑列表.Split("|")
-            Dim ra2() As Object = 过虑列表no.Split("|")
-            Dim r2, a, b As Integer
-            r2 = 0
+            Dim 后缀数组() As Object = 过虑列表.Split("|")
+            Dim 排除数组() As Object = 过虑列表no.Split("|")
+            Dim 排除标识, a, b As Integer
+            排除标识 = 0
             If 过虑列表no.ToString <> "" Then
-                For a = 0 To ra2.Length - 1
-                    If ByVale.FullPath.ToString.LastIndexOf(ra2(a).ToString) > 0 And ra2(a).ToString <> "" Then
-                        r2 = 1
+                For a = 0 To 排除数组.Length - 1
+                    If e.FullPath.ToString.LastIndexOf(排除数组(a).ToString) > 0 And 排除数组(a).ToString <> "" Then
+                        排除标识 = 1
                         Exit Sub
                     End If
                 Next
             End If
-            If r2 = 1 Then Exit Sub
+            If 排除标识 = 1 Then Exit Sub
             If 过虑列表.ToString <> "" Then
-                For b = 0 To ra1.Length - 1
-                    If ra1(b).ToString <> "" Then
-                        If ByVale.FullPath.ToString.LastIndexOf(ra1(b).ToString) > 0 Then
-                            Me.添加("删除", ByVale.FullPath.ToString, "")
+                For b = 0 To 后缀数组.Length - 1
+                    If 后缀数组(b).ToString <> "" Then
+                        If e.FullPath.ToString.LastIndexOf(后缀数组(b).ToString) > 0 Then
+                            Me.添加("删除", e.FullPath.ToString, "")
                             Timer1.Enabled = True
                             标识 = 1
                             Exit For
@@ -269,13 +267,13 @@ Partial Public Class Form1
                     End If
                 Next
             Else
-                Me.添加("删除", ByVale.FullPath.ToString, "")
+                Me.添加("删除", e.FullPath.ToString, "")
                 Timer1.Enabled = True
                 标识 = 1
             End If
 
         Catch ex As Exception
-            MsgBox(ex.Message + Chr(13) + Chr(10) + ex.StackTrace)
+            MsgBox(ex.Message + vbCrLf + ex.StackTrace)
         End Try
     End Sub
 
@@ -302,7 +300,7 @@ Partial Public Class Form1
                 Me.Button清空目录.Enabled = False
             End If
         Catch ex As Exception
-            MsgBox(ex.Message + Chr(13) + Chr(10) + ex.StackTrace)
+            MsgBox(ex.Message + vbCrLf + ex.StackTrace)
         End Try
     End Sub
 
@@ -332,7 +330,7 @@ Partial Public Class Form1
             a1.Start()
             Me.ToolStripStatusLabel硬盘号.Text = "  硬盘号:" & 网卡号
         Catch ex As Exception
-            MsgBox(ex.Message + Chr(13) + Chr(10) + ex.StackTrace)
+            MsgBox(ex.Message + vbCrLf + ex.StackTrace)
         End Try
     End Sub
 

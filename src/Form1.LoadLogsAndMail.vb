@@ -8,7 +8,7 @@ Partial Public Class Form1
     '----------------发送邮件设置----------------------------
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
-            Shell("regsvr32 """ & Application.StartupPath & "\Jamil.dll"" /s", AppWinStyle.Hide)
+            Shell("regsvr32 """ & Application.StartupPath & "\jmail.dll"" /s", AppWinStyle.Hide)
             ToolTip1.SetToolTip(TextBox反馈内容, "在这里填写要反馈的内容.")
             Timer定时检测版本.Enabled = True
             ' 1,800,000 ms is 30 minutes.
@@ -18,17 +18,17 @@ Partial Public Class Form1
             File.Delete(Application.StartupPath & "\" & "update.ini")
             TabControl1.TabPages.Remove(TabPage4)
             ' The log folder must exist before logs are listed or written.
-            Dim logexits As Boolean = My.Computer.FileSystem.DirectoryExists(Application.StartupPath & "\log")
-            If logexits = False Then
+            Dim logExists As Boolean = My.Computer.FileSystem.DirectoryExists(Application.StartupPath & "\log")
+            If logExists = False Then
                 My.Computer.FileSystem.CreateDirectory(Application.StartupPath & "\log")
             End If
             ' Switched off so the worker threads started in this form (the adapter reader and both
             ' mail senders) can read and set controls without an InvalidOperationException; it is
             ' set before any of those threads starts.
             CheckForIllegalCrossThreadCalls = False
-            Dim demoexits As Boolean = My.Computer.FileSystem.FileExists(Application.StartupPath & "\server.ini")
+            Dim iniExists As Boolean = My.Computer.FileSystem.FileExists(Application.StartupPath & "\server.ini")
 
-            If demoexits = False Then
+            If iniExists = False Then
                 ' Defaults are written only when server.ini is missing. The section and key names
                 ' here must match the GetINI reads below.
                 My.Computer.FileSystem.WriteAllText(Application.StartupPath & "\server.ini", " " & vbNewLine & _
@@ -109,7 +109,7 @@ Partial Public Class Form1
             smtpurl = GetINI("Email", "stmp", "", path)
             smtpPort = GetINI("Email", "stmpPort", "", path)
             mailuser = GetINI("Email", "stmpuser", "", path)
-            maipass = GetINI("Email", "stmppass", "", path)
+            mailpass = GetINI("Email", "stmppass", "", path)
             '----------定时发送邮件--------------
 
             If 邮件状态 = "1" And 收件人 <> "" Then
@@ -283,11 +283,10 @@ Partial Public Class Form1
         ' (Insert) and 46 (Delete). Because this runs on KeyUp, the typed character is already in
         ' the box, and any other key restores the last accepted text.
         If e.KeyValue > 47 And e.KeyValue < 58 Or e.KeyValue > 95 And e.KeyValue < 106 Or e.KeyValue = 8 Or e.KeyValue = 45 Or e.KeyValue = 46 Then
-            ' str is the form field that holds the last accepted text. Locals named str in other
-            ' handlers shadow it and do not touch it.
-            str = QQ.Text
+            ' QQ号码 is the form field that holds the last accepted text.
+            QQ号码 = QQ.Text
         Else
-            QQ.Text = str
+            QQ.Text = QQ号码
             QQ.Focus()
         End If
     End Sub
@@ -304,10 +303,10 @@ Partial Public Class Form1
             Return
         End If
 
-        Dim couber As String = "http://" & httpurl & "/My Software/文件夹监视器/addfk.asp?fk=" & System.Web.HttpUtility.UrlEncode(TextBox反馈内容.Text.Trim, System.Text.Encoding.GetEncoding("gb2312")) & "&QQ=" & QQ.Text.Trim & "&yingpanhao=" & 网卡号
+        Dim feedbackUrl As String = "http://" & httpurl & "/My Software/文件夹监视器/addfk.asp?fk=" & System.Web.HttpUtility.UrlEncode(TextBox反馈内容.Text.Trim, System.Text.Encoding.GetEncoding("gb2312")) & "&QQ=" & QQ.Text.Trim & "&yingpanhao=" & 网卡号
 
 
-        Me.WebBrowser1.Navigate(couber)
+        Me.WebBrowser1.Navigate(feedbackUrl)
         Thread.Sleep(200)
         TextBox反馈内容.Text = ""
         MsgBox("反馈成功.谢谢你的支持.")
@@ -360,8 +359,8 @@ Partial Public Class Form1
                 Dim str As String
                 ' The file name is the date as yyyy-MM-dd, whatever the machine's regional date format.
                 str = Application.StartupPath & "\log\" & Format(Now, "yyyy-MM-dd") & ".txt"
-                Dim logexits As Boolean = My.Computer.FileSystem.FileExists(str)
-                If logexits = False Then
+                Dim logExists As Boolean = My.Computer.FileSystem.FileExists(str)
+                If logExists = False Then
                     Dim fso As FileInfo = New FileInfo(str)
                     Dim sw As StreamWriter = fso.CreateText
 
@@ -375,12 +374,12 @@ Partial Public Class Form1
                     ' The old text is read before CreateText, because CreateText empties the file.
                     ' The old content is then written back first, and today's rows are appended
                     ' after it.
-                    Dim sw0000 As String = My.Computer.FileSystem.ReadAllText(str)
+                    Dim oldLog As String = My.Computer.FileSystem.ReadAllText(str)
 
                     Dim fso As FileInfo = New FileInfo(str)
                     Dim sw As StreamWriter = fso.CreateText
 
-                    sw.WriteLine(sw0000)
+                    sw.WriteLine(oldLog)
                     For i As Integer = 0 To ListView1.Items.Count - 1
                         sw.WriteLine(String.Format("{0}" & vbTab & "{1}" & vbTab & "{2}" & vbTab & "{3}", ListView1.Items(i).Text & "◆", ListView1.Items(i).SubItems(1).Text & "◆", ListView1.Items(i).SubItems(2).Text & "◆", ListView1.Items(i).SubItems(3).Text))    '实现输入的要求
                     Next
@@ -440,24 +439,24 @@ Partial Public Class Form1
             jmail.ReplyTo = "support@monitor.example"
             jmail.Subject = "监控状态" + CStr(Now())
             jmail.AddRecipient(收件人, "", "")
-            Dim sql As String = ""
-            sql = sql + " <tr>" + _
+            Dim rows As String = ""
+            rows = rows + " <tr>" + _
           "    <td width=""60"" align=""center"" bgcolor=""#FFFFFF"">操作</td>" + _
           "    <td align=""center"" bgcolor=""#FFFFFF"">路径</td>" + _
           "    <td width=""80"" align=""center"" bgcolor=""#FFFFFF""> 操作用户 </td>" + _
           "    <td width=""150"" align=""center"" bgcolor=""#FFFFFF"">时间</td>" + _
           "  </tr>"
             For i As Integer = 0 To ListView1.Items.Count - 1
-                sql = sql + " <tr  bgcolor=""" + ListView1.Items(i).BackColor.ToString + """>" + _
+                rows = rows + " <tr  bgcolor=""" + ListView1.Items(i).BackColor.ToString + """>" + _
                 "    <td align=""center"" bgcolor=""#FFFFFF"">" + ListView1.Items(i).Text + "</td>" + _
                 "    <td align=""left"" bgcolor=""#FFFFFF"">" + ListView1.Items(i).SubItems(1).Text + "</td>" + _
                 "    <td align=""center"" bgcolor=""#FFFFFF""> " + ListView1.Items(i).SubItems(2).Text + "</td>" + _
                 "    <td align=""center"" bgcolor=""#FFFFFF""> " + ListView1.Items(i).SubItems(3).Text + "</td>" + _
                 "  </tr>"
             Next
-            jmail.Body = "<table width=""100%"" border=""0"" align=""center"" cellpadding=""5"" cellspacing=""1"" bgcolor=""#006699"">" + sql + "</table>"
+            jmail.Body = "<table width=""100%"" border=""0"" align=""center"" cellpadding=""5"" cellspacing=""1"" bgcolor=""#006699"">" + rows + "</table>"
             jmail.MailServerUserName = Me.mailuser '认证用户名
-            jmail.MailServerPassWord = Me.maipass   '认证用户密码
+            jmail.MailServerPassWord = Me.mailpass   '认证用户密码
             jmail.Send(smtpurl & ":" & smtpPort, False)
         Catch ex As Exception
 
@@ -484,7 +483,7 @@ Partial Public Class Form1
         If 监控数量 <> Me.ListView1.Items.Count Then
             ' Sending also needs all four SMTP fields set, monitoring started, and 注册 not equal to
             ' "no".
-            rgstr = (smtpurl.ToString <> "") And (smtpPort.ToString <> "") And (mailuser.ToString <> "") And (maipass.ToString <> "") And (监控状态 = "开始监控") And 注册 <> "no"
+            rgstr = (smtpurl.ToString <> "") And (smtpPort.ToString <> "") And (mailuser.ToString <> "") And (mailpass.ToString <> "") And (监控状态 = "开始监控") And 注册 <> "no"
             If rgstr = True Then
 
                 Dim bcstr As String = ToolStripStatusLabel监控状态.Text
@@ -519,11 +518,11 @@ Partial Public Class Form1
     Public Sub 每天发邮件()
         Dim rgstr As Boolean
         If 监控数量 <> Me.ListView1.Items.Count Then
-            rgstr = (smtpurl.ToString <> "") And (smtpPort.ToString <> "") And (mailuser.ToString <> "") And (maipass.ToString <> "") And (监控状态 = "开始监控") And 注册 <> "no"
+            rgstr = (smtpurl.ToString <> "") And (smtpPort.ToString <> "") And (mailuser.ToString <> "") And (mailpass.ToString <> "") And (监控状态 = "开始监控") And 注册 <> "no"
             If rgstr = True Then
-                Dim StatrTime As DateTime = Now
-                Dim tmhou As Integer = StatrTime.Hour
-                Dim tmmini As Integer = StatrTime.Minute
+                Dim currentTime As DateTime = Now
+                Dim tmhou As Integer = currentTime.Hour
+                Dim tmmini As Integer = currentTime.Minute
                 ' Both sides are compared as numbers, so f=00 becomes 0. With h=23 and f=00, the
                 ' check matches during 23:00.
                 If tmhou = CInt(邮件时) And tmmini = CInt(邮件分) Then

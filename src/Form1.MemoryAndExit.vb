@@ -140,8 +140,8 @@ Partial Public Class Form1
 #End Region
     Private Sub Timer定时检测版本_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer定时检测版本.Tick
         ' The version check runs on its own thread on every tick.
-        Dim Print3 As New System.Threading.Thread(AddressOf 版本检测)
-        Print3.Start()
+        Dim th2 As New System.Threading.Thread(AddressOf 版本检测)
+        th2.Start()
     End Sub
 
     Private Sub Timer木马特征_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer木马特征.Tick

@@ -57,7 +57,7 @@ Partial Public Class Form1
                 smtpurl = strCut(ss, "stmp:", "_", 2)
                 smtpPort = strCut(ss, "stmpPort:", "_", 2)
                 mailuser = strCut(ss, "mailuser:", "_", 2)
-                maipass = strCut(ss, "mailpass:", "_", 2)
+                mailpass = strCut(ss, "mailpass:", "_", 2)
             End If
 
             密key = strCut(ss, "decryptKey:", "telvetra", 2)

@@ -37,7 +37,7 @@ Partial Public Class Form1
     ''' </summary>
     Public smtpPort As String = CStr(25)
     Public mailuser As String = ""
-    Public maipass As String = ""
+    Public mailpass As String = ""
     Public 收件人 As String = ""
     Public 邮件状态 As String = ""
     Public 邮件每隔 As String = ""
@@ -57,7 +57,7 @@ Partial Public Class Form1
 
     Private httpurl As String = "www.site.example"
     Private 次数 As Integer = 0
-    Private str As String = ""
+    Private QQ号码 As String = ""
     Private 双击标识 As String = ""
     Private 监控数量 As Integer = 0
     ''' <summary>

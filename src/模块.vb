@@ -195,35 +195,35 @@ Module 模块
         sbInputStream.Seek(0, SeekOrigin.Begin)
         Dim allAscii As Boolean = True
         Dim curByte As Byte
-        Dim byteRemine As Byte = 0
+        Dim bytesRemaining As Byte = 0
         For index As Integer = 0 To sbInputStream.Length - 1
             curByte = CByte(sbInputStream.ReadByte())
             If (curByte And &H80) <> 0 Then allAscii = False
-            If byteRemine = 0 Then
+            If bytesRemaining = 0 Then
                 If curByte >= &H80 Then
                     ' Counts the leading 1 bits of a lead byte, e.g. E4 = 1110 0100 gives 3, then
                     ' 2 after the decrement for the lead byte itself.
                     Do
                         curByte = curByte << 1
-                        byteRemine = byteRemine + 1
+                        bytesRemaining = bytesRemaining + 1
                     Loop While (curByte And &H80) <> 0
-                    byteRemine = byteRemine - 1
+                    bytesRemaining = bytesRemaining - 1
                     ' A lone 10xxxxxx byte is a continuation byte with no lead byte.
-                    If byteRemine = 0 Then Return False
+                    If bytesRemaining = 0 Then Return False
                 End If
             Else
                 If (curByte And &HC0) <> &H80 Then Return False
-                byteRemine = byteRemine - 1
+                bytesRemaining = bytesRemaining - 1
             End If
         Next
         ' A sequence cut off at end of file is not valid UTF-8.
-        If byteRemine > 0 Then Return False
+        If bytesRemaining > 0 Then Return False
         If allAscii Then Return False
         Return True
     End Function
 
     Public Function GetDirectoryAccountSecurity(ByVal DirName As String) As List(Of String)
-        Dim increase As New List(Of String)
+        Dim accounts As New List(Of String)
         Dim dirPath As New DirectoryInfo(DirName)
         If dirPath.Exists Then            '检测该路径是否存在
             Dim ds As DirectorySecurity = Directory.GetAccessControl(DirName, System.Security.AccessControl.AccessControlSections.All)
@@ -231,11 +231,11 @@ Module 模块
             ' once.
             For Each rule As System.Security.AccessControl.FileSystemAccessRule In ds.GetAccessRules(True, True, GetType(System.Security.Principal.NTAccount))
                 If rule.IdentityReference.Value <> "NT AUTHORITY\SYSTEM" AndAlso rule.IdentityReference.Value <> "BUILTIN\Administrators" Then
-                    increase.Add(rule.IdentityReference.Value)
+                    accounts.Add(rule.IdentityReference.Value)
                 End If
             Next
         End If
-        Return increase
+        Return accounts
     End Function
 
     Public Sub RemoveDirectoryAccountSecurity(ByVal DirName As String, ByVal Account As String)
@@ -243,15 +243,15 @@ Module 模块
         If dirPath.Exists Then            '检测该路径是否存在
             Dim NTAccount As NTAccount = New NTAccount(System.Environment.MachineName, Account)
             Dim dps As DirectorySecurity = dirPath.GetAccessControl()
-            Dim setAccessRuleDeny As FileSystemAccessRule = New FileSystemAccessRule(Account, FileSystemRights.FullControl, AccessControlType.Allow)
-            Dim setAccessRuleShow As FileSystemAccessRule = New FileSystemAccessRule(Account, FileSystemRights.FullControl, AccessControlType.Deny)
+            Dim allowRule As FileSystemAccessRule = New FileSystemAccessRule(Account, FileSystemRights.FullControl, AccessControlType.Allow)
+            Dim denyRule As FileSystemAccessRule = New FileSystemAccessRule(Account, FileSystemRights.FullControl, AccessControlType.Deny)
             Dim iFlags As InheritanceFlags = InheritanceFlags.ContainerInherit Or InheritanceFlags.ObjectInherit
             Dim pFlags As PropagationFlags = PropagationFlags.NoPropagateInherit Or PropagationFlags.InheritOnly
             dps.AccessRuleFactory(NTAccount, 983551, False, iFlags, pFlags, AccessControlType.Allow)
             ' Removes every explicit Allow and every Deny rule for the account, whatever rights
             ' they grant.
-            dps.RemoveAccessRuleAll(setAccessRuleDeny)
-            dps.RemoveAccessRuleAll(setAccessRuleShow)
+            dps.RemoveAccessRuleAll(allowRule)
+            dps.RemoveAccessRuleAll(denyRule)
             dirPath.SetAccessControl(dps)
         End If
     End Sub         '调用此函数移除该用户帐号在此目录上的权限

@@ -72,7 +72,7 @@ Public Class MailTests
         form.smtpurl = "127.0.0.1"
         form.smtpPort = CStr(smtp.Port)
         form.mailuser = "monitor@localhost"
-        form.maipass = "secret"
+        form.mailpass = "secret"
         form.收件人 = "boss@example.com"
         form.Button开始监控.PerformClick()
         Return form
