@@ -169,9 +169,9 @@ Public Class Emai
     End Sub
     Public Function IsEmail(ByVal PString)
         Dim flag1 = False, flag2 = False
-        For i As Object = 2 To Len(PString) - 1
-            If Mid(PString, CInt(i), 1) = "@" Then flag1 = True
-            If (Mid(PString, CInt(i), 1) = ".") And (flag1 = True) Then flag2 = True
+        For i As Integer = 2 To Len(PString) - 1
+            If Mid(PString, i, 1) = "@" Then flag1 = True
+            If (Mid(PString, i, 1) = ".") And (flag1 = True) Then flag2 = True
         Next
         If (flag1 = True) And (flag2 = True) Then
             IsEmail = True

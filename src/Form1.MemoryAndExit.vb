@@ -92,7 +92,7 @@ Partial Public Class Form1
         ListBox日志列表.Items.Clear()
         ListView日志.Items.Clear()
         Thread.Sleep(200)
-        Dim printTxt As String, myFile As FileInfo, sw As StreamWriter, i As Integer
+        Dim myFile As FileInfo, sw As StreamWriter, i As Integer
         Dim isExists As Boolean, reader As String, write As StreamWriter
         Dim file1 As String = Application.StartupPath & "\log\" & Format(Now, "yyyy-MM-dd") & ".txt"
         isExists = My.Computer.FileSystem.FileExists(file1)

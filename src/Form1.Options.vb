@@ -69,7 +69,7 @@ Partial Public Class Form1
 
             ListView1.Items.Add(lvwitem)
             路径 = a2
-            If 最小化 = True Then '1.5
+            If 最小化 = True Then
                 NotifyIcon1.BalloonTipTitle = "剑儿服务器监控器提醒"
                 NotifyIcon1.BalloonTipText = "操作类型:  " & a1 & vbCrLf & "  路径: " & a2
                 NotifyIcon1.ShowBalloonTip(1000)
@@ -95,7 +95,7 @@ Partial Public Class Form1
                             MsgBox("你选择的目录以存在.")
                         End If
                     Next
-                    If retstr = "" Then  '1.3
+                    If retstr = "" Then
                         str3 = (folderBrowserDialog1.SelectedPath.Trim)
                         ListBox监控目录.Items.Add(str3)
                         监控(str3)

@@ -6,7 +6,7 @@ Imports System.Text
 Imports System.Management
 Imports JMAIL
 Imports System.Diagnostics
-Imports IrisSkin2
+Imports Sunisoft.IrisSkin
 Imports System.ComponentModel
 Imports System.Threading
 Imports System.ServiceProcess
@@ -35,7 +35,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' Kept as text and defaults to 25, the standard SMTP port.
     ''' </summary>
-    Public smtpPort As String = CStr(25)
+    Public smtpPort As String = "25"
     Public mailuser As String = ""
     Public mailpass As String = ""
     Public 收件人 As String = ""
