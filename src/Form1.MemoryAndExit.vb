@@ -12,11 +12,6 @@ Imports System.Windows.Forms
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-#Region "全局变量声明"
-#End Region
-#Region " 页面布局 "
-#End Region
-
 #Region " 内存管理 "
     Structure SYSTEMTIME_INFO
         Dim wYear As UInt16

@@ -8,9 +8,6 @@ Imports Microsoft.Win32
 
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
-#Region "Windows 窗体设计器生成的代码 "
-
-#End Region
 
 
     Private Shared Keys() As Byte = {&H1, &H2, &H3, &H4, &H5, &H6, &H7, &H8}
